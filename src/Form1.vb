@@ -1,0 +1,1011 @@
+Option Explicit On
+
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports System.Drawing.Drawing2D
+
+''' <summary>
+''' Holds one photo in two bitmaps: img is the loaded original and canvas is the colour-adjusted
+''' copy that is painted and printed.
+''' </summary>
+Public Class Form1
+
+#Region "定数と変数の宣言"
+
+    ''定数の宣言
+    'B_No:ボタン数、T_M_No:切り抜き縦横比メニュー数、F_M_No:オプションメニュー数
+    Private B_No As Integer = 8
+    ''' <summary>
+    ''' These counts, with B_No, are used as upper bounds for the arrays below, so each array has
+    ''' one more slot than is used and the last slot stays Nothing. Field initialisers run in
+    ''' declaration order, so the counts must stay above the arrays.
+    ''' </summary>
+    Private T_M_No As Integer = 10
+    Private F_M_No As Integer = 2
+
+    ''変数の宣言
+    '機能ボタンオブジェクト
+    Private Function_Button(B_No) As Button
+    'トリミング縦横比の選択肢オブジェクト
+    Private T_Context_Menu(T_M_No) As ToolStripMenuItem
+    'その他機能の選択肢オブジェクト
+    Private F_Context_Menu(F_M_No) As ToolStripMenuItem
+
+    '描画する部分の切り取り座標
+    Private srcDrawRectangle As System.Drawing.Rectangle
+    '描画する座標とサイズ
+    Private desDrawRectangle As System.Drawing.Rectangle
+    '前回の描画する部分の切り取り座標
+    Private srcDrawRectangle_temp As System.Drawing.Rectangle
+
+    '描画作成用作業座標
+    Private Area_rect As System.Drawing.Rectangle
+
+    '新しい切り抜き枠
+    Private NewTrimRect As System.Drawing.Rectangle
+
+    ''画像の表示に関する変数
+    '対象画像
+    Private img As Bitmap
+    Public img_Width As Integer
+    Public img_Height As Integer
+    Public img_wDpi As Single
+    Public img_hDpi As Single
+
+    '色調整を行うキャンバス
+    Private canvas As Bitmap
+    ' ズーム倍率
+    Private zoomRatio As Double = 1.0
+    'ズームの基点
+    Private click_point As System.Drawing.Point
+    '画像開始位置
+    Private imgPoint1 As System.Drawing.Point
+    'クリック位置
+    Private mouse_point As System.Drawing.Point
+
+    Private Load_Flag As Boolean
+    Private Trimming_Flag As Boolean
+    Private Trimming_Flag_Flag As Boolean
+
+
+    '切り抜き用開始座標オブジェクト
+    Private sPos As MouseEventArgs
+    '切り抜き用終了座標オブジェクト
+    Private ePos As MouseEventArgs
+
+    ''画像の解像度
+    Private hRes As Single
+    Private vRes As Single
+
+    ''印刷関係の変数
+    'PrintDocumentオブジェクト宣言
+    Public pd As New Printing.PrintDocument()
+    'ページ設定ダイアログオブジェクト宣言
+    Public psd As New PageSetupDialog()
+    '印刷ダイアログオブジェクト宣言
+    Public pdlg As New PrintDialog()
+
+    '印刷に使う描画する座標とサイズ
+    Public p_Rectangle As System.Drawing.Rectangle
+
+    '印刷に使う倍率(１:写真→ページ、２:ページ→DPI補正）
+    Public p_zoomRatio1 As Double = 1.0
+    Public p_zoomRatio2 As Double = 1.0
+    'プレビュー実行時とそれ以外の判定フラグ
+    Public Print_Flag As Boolean
+
+    '0:自由選択　1:1：1　2:2：1　3:3：2　4:4：3　5:16：9
+    '6:1：2　7:2：3　8:3：4　9:9：16
+    Private Horizontal As Double = 0
+    Private Vertical As Double = 0
+
+    '説明書ファイルのパス
+    Private strHelpPath As String = System.IO.Path.Combine(Application.StartupPath, "GraphicBloomer.chm")
+
+#End Region
+
+#Region "フォームの新規作成"
+    Public Sub New()
+
+        ' この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+    End Sub
+
+#End Region
+
+#Region "フォーム＋ボタン設定..FormKeyDown/FormLoad/TMenuClick/FormResize/"
+    Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+        ' The form owns img and canvas and releases both here.
+        If Not IsNothing(img) Then
+            '終了時の画像リソースの開放
+            img.Dispose()
+        End If
+
+        '追加機能利用時のリソース開放
+        If Not IsNothing(canvas) Then
+            canvas.Dispose()
+        End If
+
+    End Sub
+
+    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+        '切り抜き有効化判定フラグの無効化
+        Trimming_Flag_Flag = False
+
+    End Sub
+
+
+    ''' <summary>
+    ''' KeyPreview is on, so arrow keys reach the form before child controls. KeyData includes
+    ''' modifiers, so Shift+Up or Ctrl+Down do not zoom. Nothing happens while trimming.
+    ''' </summary>
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+
+        ' Holds the photo point at the centre of the box, so arrow zoom keeps that point centred
+        ' the way the wheel keeps the point under the cursor.
+        Dim ketsugan As New Point
+
+        '非切り抜き時
+        If Not Trimming_Flag Then
+            '参照点の再設定（Picture_Box表示領域の中心位置に表示している写真上の点）
+            ketsugan = New Point(Math.Round((Picture_Box.Width / 2 - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((Picture_Box.Height / 2 - desDrawRectangle.Y) / zoomRatio, _
+                             MidpointRounding.AwayFromZero))
+
+            '押されたキーが「↑」の場合（上キーが押されたらズームイン）
+            If e.KeyData = Keys.Up Then
+                '縮小率が1000%ではない場合でキーが押された場合は、縮尺率を上げる
+                If desDrawRectangle.Width < Picture_Box.Width * 10 Or desDrawRectangle.Height < Picture_Box.Height * 10 Then
+                    zoomRatio = zoomRatio * 1.1
+                End If
+            ElseIf e.KeyData = Keys.Down Then
+                '押されたキーが「↓」の場合（下キーが押されたらズームアウト）
+                If desDrawRectangle.Width > Picture_Box.Width / 2 Or desDrawRectangle.Height > Picture_Box.Height / 2 Then
+                    '縮小率が50%ではない場合でキーが押された場合は、縮尺率を下げる
+                    zoomRatio = zoomRatio * 0.9
+                End If
+            End If
+
+            ' Size is taken from the source rectangle times the ratio rather than from the
+            ' previous drawn size, so rounding does not build up over many steps.
+            desDrawRectangle.Width = Math.Round(srcDrawRectangle.Width * zoomRatio, MidpointRounding.AwayFromZero)
+            desDrawRectangle.Height = Math.Round(srcDrawRectangle.Height * zoomRatio, MidpointRounding.AwayFromZero)
+
+            '写真の幅がPicture_Boxより小さい時、描画場所を中央一致に再設定
+            If desDrawRectangle.Width < Picture_Box.Width Then
+                desDrawRectangle.X = Math.Round((Picture_Box.Width - srcDrawRectangle.Width * zoomRatio) / 2, MidpointRounding.AwayFromZero)
+            Else
+                'X座標の最終座標を作成
+                'Picture_Box表示領域の中心付近を基点として写真を描画する場所とサイズ変更後値から算出
+                desDrawRectangle.X = Math.Round((Picture_Box.Width) / 2 - ketsugan.X * zoomRatio, MidpointRounding.AwayFromZero)
+            End If
+
+            '写真の高さがPicture_Boxより小さい時、描画場所を中央一致に再設定
+            If desDrawRectangle.Height < Picture_Box.Height Then
+                desDrawRectangle.Y = Math.Round((Picture_Box.Height - srcDrawRectangle.Height * zoomRatio) / 2, MidpointRounding.AwayFromZero)
+            Else
+                '縮尺率を変えた場合のY座標の最終座標を作成
+                desDrawRectangle.Y = Math.Round((Picture_Box.Height) / 2 - ketsugan.Y * zoomRatio, MidpointRounding.AwayFromZero)
+            End If
+
+            '描画
+            Picture_Box.Invalidate()
+        End If
+
+
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim Funtion_No(B_No) As String
+        Dim Tri_M_No(T_M_No) As String
+        Dim F_Menu(F_M_No) As String
+
+        Dim Fun_image(B_No) As Image
+
+        Dim Tag_Name As String
+
+        Dim Function_i, Function_j As Integer
+
+        Dim Photo_Informa1 As String() = New String(1) {"撮影日時", ""}
+        Dim Photo_Informa2 As String() = New String(1) {"絞り値", ""}
+        Dim Photo_Informa3 As String() = New String(1) {"シャッター速度", ""}
+        Dim Photo_Informa4 As String() = New String(1) {"露出補正", ""}
+        Dim Photo_Informa5 As String() = New String(1) {"ISO感度", ""}
+        Dim Photo_Informa6 As String() = New String(1) {"カメラメーカー", ""}
+        Dim Photo_Informa7 As String() = New String(1) {"カメラ機種", ""}
+        Dim Photo_Informa8 As String() = New String(1) {"画像サイズ", ""}
+        Dim Photo_Informa9 As String() = New String(1) {"画像解像度", ""}
+        Dim Photo_Informa10 As String() = New String(1) {"ファイルサイズ", ""}
+        Dim Photo_Informa11 As String() = New String(1) {"保存場所", ""}
+
+        'フォームのサイズを指定する
+        '初期サイズ
+        Me.Size = New Size(850, 610)
+        ' All three bottom panels share one spot. Switching tabs shows Panel3, which holds the
+        ' size label, and hides the two slider panels.
+        Panel1.Size = New Size(725, 60)
+        Panel1.Location = New Point(100, 500)
+
+        Panel2.Size = New Size(725, 60)
+        Panel2.Location = New Point(100, 500)
+
+        Panel3.Size = New Size(720, 60)
+        Panel3.Location = New Point(100, 500)
+
+
+        'Labelの表示内容を指定する
+        Label6.Text = "【 画像サイズ ： 】"
+
+        With ListView1
+            .Scrollable = False
+            .Columns.Add("", 100, HorizontalAlignment.Left)
+            .Columns.Add("", 100, HorizontalAlignment.Left)
+
+            ' Every other row is shaded, so the rows must keep this order.
+            .Items.Add(New ListViewItem(Photo_Informa1))
+            .Items(0).BackColor = Color.WhiteSmoke
+            .Items.Add(New ListViewItem(Photo_Informa2))
+            .Items.Add(New ListViewItem(Photo_Informa3))
+            .Items(2).BackColor = Color.WhiteSmoke
+            .Items.Add(New ListViewItem(Photo_Informa4))
+            .Items.Add(New ListViewItem(Photo_Informa5))
+            .Items(4).BackColor = Color.WhiteSmoke
+            .Items.Add(New ListViewItem(Photo_Informa6))
+            .Items.Add(New ListViewItem(Photo_Informa7))
+            .Items(6).BackColor = Color.WhiteSmoke
+            .Items.Add(New ListViewItem(Photo_Informa8))
+            .Items.Add(New ListViewItem(Photo_Informa9))
+            .Items(8).BackColor = Color.WhiteSmoke
+            .Items.Add(New ListViewItem(Photo_Informa10))
+            .Items.Add(New ListViewItem(Photo_Informa11))
+            .Items(10).BackColor = Color.WhiteSmoke
+            .AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
+
+            'strHelpPathの読み込み
+            HelpProvider1.HelpNamespace = strHelpPath
+
+            'TabControlのサイズと位置を指定する
+            TabControl1.Size = New Size(725, 480)
+            TabControl1.Location = New Point(100, 10)
+
+            TabControl1.SelectedIndex = 0
+
+            'フラグの初期化
+            Load_Flag = False
+            Trimming_Flag = False
+            Trimming_Flag_Flag = False
+
+        End With
+
+        Funtion_No(0) = "開く"
+        Funtion_No(1) = "光補正"
+        Funtion_No(2) = "色補正"
+        Funtion_No(3) = "切り抜"
+        Funtion_No(4) = "右回転"
+        Funtion_No(5) = "左回転"
+        Funtion_No(6) = "保存"
+        Funtion_No(7) = "印刷"
+
+        Fun_image(0) = My.Resources.open
+        Fun_image(1) = My.Resources.brightness
+        Fun_image(2) = My.Resources.color
+        Fun_image(3) = My.Resources.trimming
+        Fun_image(4) = My.Resources.right
+        Fun_image(5) = My.Resources.left
+        Fun_image(6) = My.Resources.save
+        Fun_image(7) = My.Resources.print
+
+
+        ' ファンクションボタン
+        For Function_i = 0 To B_No - 1
+
+            ' Tag holds the index, so one Click handler serves every button. Only Open starts
+            ' enabled.
+            Function_Button(Function_i) = New Button
+            With Function_Button(Function_i)
+                .Parent = Me
+                .Left = 10
+                ' Buttons stack 70 pixels apart, so the eighth sits at top 500.
+                .Top = (Function_i * 70) + 10
+                .Size = New Size(80, 60)
+                .Text = Funtion_No(Function_i)
+                .Font = New Font("MS UI Gothic", 11, FontStyle.Regular)
+                .Tag = Function_i
+                .BackColor = System.Drawing.SystemColors.Control
+                .FlatStyle = System.Windows.Forms.FlatStyle.Standard
+                .Image = Fun_image(Function_i)
+                .ImageAlign = ContentAlignment.BottomCenter
+                .TextAlign = ContentAlignment.TopCenter
+                .Padding = New Padding(3, 3, 3, 2)
+                .TabIndex = Function_i
+                .Enabled = False
+            End With
+
+            AddHandler Function_Button(Function_i).Click, AddressOf Button_Click
+            Function_Button(0).Enabled = True
+
+
+        Next Function_i
+
+
+        'ToolTipコンポーネントのプロパティを変更する
+        ToolTip1.IsBalloon = True '吹き出し型
+        ToolTip1.AutoPopDelay = 10000  '表示しておくミリ秒数
+
+        'マウスがコントロール領域に入ったときのToolTipを設定する
+        ToolTip1.SetToolTip(Function_Button(0), "写真ファイルを選択して、ウインドウ内に表示します。")
+        ToolTip1.SetToolTip(Function_Button(1), "写真の「明るさ」「コントラスト」「鮮やかさ」を補正します。" + Chr(13) + "ウインドウ下に表示されるスライダーで調節できます。" + Chr(13) + "スライダーラベルのダブルクリックで値を元に戻します。")
+        ToolTip1.SetToolTip(Function_Button(2), "写真を構成する赤、緑、青の色の濃さを補正します。" + Chr(13) + "ウインドウ下に表示されるスライダーで調節できます。" + Chr(13) + "スライダーラベルのダブルクリックで値を元に戻します。")
+        ToolTip1.SetToolTip(Function_Button(3), "写真の必要な部分だけをドラッグして切り出します。" + Chr(13) + "新しい切り抜き枠を赤色で、既存の切り抜き枠を黄緑色で表示します。" + Chr(13) + "写真のダブルクリックで全体を選び直します。")
+        ToolTip1.SetToolTip(Function_Button(4), "写真の向きを右に90°回転します。")
+        ToolTip1.SetToolTip(Function_Button(5), "写真の向きを左に90°回転します。")
+        ToolTip1.SetToolTip(Function_Button(6), "調整した写真をファイルに保存します。")
+        ToolTip1.SetToolTip(Function_Button(7), "写真を印刷します。")
+
+        'DragDrop初期設定
+        Picture_Box.AllowDrop = True
+
+        ''pd初期設定
+        pd.OriginAtMargins = False
+        ''pd初期設定ここまで
+
+        'デフォルトの用紙を選択して初期モードを設定する
+        psd.PageSettings = New Printing.PageSettings
+        ' The dialog shows margins in millimetres, while PageSettings keeps them in hundredths of
+        ' an inch.
+        psd.EnableMetric = True
+        '印刷ダイアログにPrintDocumentオブジェクトを設定
+        pdlg.Document = pd
+        'ページ設定ダイアログにPrintDocumentオブジェクトを設定
+        psd.Document = pd
+        'ページの余白をシステムの値を使わずゼロにする
+        psd.PageSettings.Margins = New System.Drawing.Printing.Margins(0, 0, 0, 0)
+
+
+        '切り抜き時の縦横比の選択肢
+        Tri_M_No(0) = "自由選択"
+        Tri_M_No(1) = "幅 : 高さ = 1 : 1"
+        Tri_M_No(2) = "幅 : 高さ = 2 : 1"
+        Tri_M_No(3) = "幅 : 高さ = 3 : 2"
+        Tri_M_No(4) = "幅 : 高さ = 4 : 3"
+        Tri_M_No(5) = "幅 : 高さ = 16 : 9"
+        Tri_M_No(6) = "幅 : 高さ = 1 : 2"
+        Tri_M_No(7) = "幅 : 高さ = 2 : 3"
+        Tri_M_No(8) = "幅 : 高さ = 3 : 4"
+        Tri_M_No(9) = "幅 : 高さ = 9 : 16"
+
+        For Function_j = 0 To T_M_No - 1
+
+            T_Context_Menu(Function_j) = New ToolStripMenuItem()
+            With T_Context_Menu(Function_j)
+                .Text = Tri_M_No(Function_j)
+                ' T_Menu_Click finds items by this name in ContextMenuStrip1, so names must be
+                ' unique within that strip. The same names in ContextMenuStrip2 do not collide.
+                .Name = "ToolStripMenuItem" & CStr(Function_j)
+                .Checked = False
+                .Tag = Function_j
+            End With
+
+            ContextMenuStrip1.Items.Add(T_Context_Menu(Function_j))
+            AddHandler T_Context_Menu(Function_j).Click, AddressOf T_Menu_Click
+        Next Function_j
+
+        'オプション機能（反転）の選択肢
+        F_Menu(0) = "左右反転"
+        F_Menu(1) = "上下反転"
+
+        For Function_j = 0 To F_M_No - 1
+            F_Context_Menu(Function_j) = New ToolStripMenuItem()
+            With F_Context_Menu(Function_j)
+                .Text = F_Menu(Function_j)
+                .Name = "ToolStripMenuItem" & CStr(Function_j)
+                .TextAlign = ContentAlignment.MiddleCenter
+                .Tag = Function_j
+            End With
+            ContextMenuStrip2.Items.Add(F_Context_Menu(Function_j))
+            AddHandler F_Context_Menu(Function_j).Click, AddressOf F_Menu_Click
+        Next Function_j
+
+
+        ' Matches the initial Horizontal = Vertical = 0, free selection.
+        T_Context_Menu(0).Checked = True
+
+        ' Opens only the first argument that names an existing file and ignores the rest.
+        For Each Tag_Name In My.Application.CommandLineArgs
+            If File.Exists(Tag_Name) Then
+                File_Open(Tag_Name)
+                Exit Sub
+            End If
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Tag values outside 0 to 9 keep the previous ratio. Width and height of 0 mean a free crop.
+    ''' </summary>
+    Public Sub T_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim cName As ToolStripMenuItem
+        cName = CType(sender, ToolStripMenuItem)
+        '選択された項目のCheckedプロパティをtrue（チェックあり）にする
+        cName.Checked = True
+
+        '選択された項目以外のCheckedプロパティを
+        'false（チェックなし）にする
+        Dim menu As ToolStripItem
+        For Each menu In ContextMenuStrip1.Items
+
+            ' Compares by reference with the item found by name, which depends on the names being
+            ' unique.
+            If menu IsNot ContextMenuStrip1.Items.Item(cName.Name) Then
+                CType(menu, ToolStripMenuItem).Checked = False
+            End If
+        Next
+
+
+        '縦横比の計算式の割り振り
+        If CInt(cName.Tag) = 0 Then
+            '自由選択
+            Horizontal = 0
+            Vertical = 0
+        ElseIf CInt(cName.Tag) = 1 Then
+            '1:1
+            Horizontal = 1
+            Vertical = 1
+        ElseIf CInt(cName.Tag) = 2 Then
+            '2:1
+            Horizontal = 2
+            Vertical = 1
+        ElseIf CInt(cName.Tag) = 3 Then
+            '3:2
+            Horizontal = 3
+            Vertical = 2
+        ElseIf CInt(cName.Tag) = 4 Then
+            '4:3
+            Horizontal = 4
+            Vertical = 3
+        ElseIf CInt(cName.Tag) = 5 Then
+            '16:9
+            Horizontal = 16.0
+            Vertical = 9
+        ElseIf CInt(cName.Tag) = 6 Then
+            ' 縦が長い場合
+            '1:2
+            Horizontal = 1
+            Vertical = 2
+        ElseIf CInt(cName.Tag) = 7 Then
+            '2:3
+            Horizontal = 2
+            Vertical = 3
+        ElseIf CInt(cName.Tag) = 8 Then
+            '3:4
+            Horizontal = 3
+            Vertical = 4
+        ElseIf CInt(cName.Tag) = 9 Then
+            '9:16
+            Horizontal = 9.0
+            Vertical = 16
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' At the minimum form size of 850 × 610 the tab control gets 725 × 480, the same as set in
+    ''' Load. Any resize refits the image and loses the current zoom.
+    ''' </summary>
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+
+        'TabControlの位置と大きさ
+        With TabControl1
+            .Location = New Point(100, 10)
+            .Size = New Size(Me.Width - 125, Me.Height - 130)
+        End With
+
+
+        If Not img Is Nothing Then
+            Area_rect = New Rectangle
+            Image_Process()
+            'テンポラリに描画
+            Picture_Box.Invalidate()
+        End If
+
+    End Sub
+#End Region
+
+#Region "各処理関数"
+
+    ''' <summary>
+    ''' Fits the whole crop inside the box less a 10-pixel margin and discards any user zoom and
+    ''' pan. A 4000 × 3000 crop in a 711 × 441 box has aspect 1.33 &lt; 1.61, so height fits: the
+    ''' ratio is 431 / 3000 ≈ 0.1437 and the photo is drawn 575 × 431 at (67, 4). The crop must have
+    ''' a nonzero height.
+    ''' </summary>
+    Private Sub Image_Process()
+
+        '画面上での写真の大きさを適正に計算する
+
+        '表示領域の縦横比に対して写真が縦長か横長かを判断し、比が小さい方を基準にする
+        If srcDrawRectangle.Width / srcDrawRectangle.Height < Picture_Box.Width / Picture_Box.Height Then
+            '写真の方が縦長の場合
+            '倍率で表示領域にあわせ、高さを合わせる
+            zoomRatio = (Picture_Box.Height - 10) / srcDrawRectangle.Height
+        Else
+            '写真の方が横長の場合、またはアスペクト比が等しい場合
+            '倍率で表示領域にあわせ、幅を合わせる
+            zoomRatio = (Picture_Box.Width - 10) / srcDrawRectangle.Width
+        End If
+
+        desDrawRectangle.Width = Math.Round(srcDrawRectangle.Width * zoomRatio, MidpointRounding.AwayFromZero)
+        desDrawRectangle.Height = Math.Round(srcDrawRectangle.Height * zoomRatio, MidpointRounding.AwayFromZero)
+        desDrawRectangle.X = Math.Round((Picture_Box.Width - 10 - srcDrawRectangle.Width * zoomRatio) / 2, MidpointRounding.AwayFromZero) + 4
+        desDrawRectangle.Y = Math.Round((Picture_Box.Height - 10 - srcDrawRectangle.Height * zoomRatio) / 2, MidpointRounding.AwayFromZero) + 4
+
+        '切り抜きモードでない場合
+        If Not Trimming_Flag Then
+            '写真のサイズ表示を行う
+            Trimming_Rectangle()
+            Label6.Text = "【 画像サイズ ：　幅 " + CStr(srcDrawRectangle.Width) + " x 高さ " + CStr(srcDrawRectangle.Height) + " pixel " + "】"
+        End If
+
+    End Sub
+
+#End Region
+
+#Region "ピクチャーに対する動作を設定する"
+
+    Private Sub Picture_Box_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Picture_Box.DragDrop
+
+        ' Only the first dropped file is opened.
+        Dim filename As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+        Dim Tag_Name As String
+
+        Tag_Name = filename(0)
+
+        File_Open(Tag_Name)
+
+
+    End Sub
+
+    Private Sub Picture_Box_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Picture_Box.DragEnter
+        ' For any other data Effect stays None, so DragDrop fires only for files.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the box while trimming commits the crop. A non-empty selection with positive size
+    ''' becomes the new source rectangle, and otherwise the crop from before trimming is restored.
+    ''' </summary>
+    Private Sub Picture_Box_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Box.LostFocus
+
+        '切り抜きの新しい領域が選択されており、規定の大きさを上回っている場合
+        If Trimming_Flag Then
+
+            Trimming_Rectangle()
+
+            If Not Area_rect = Nothing And NewTrimRect.Width > 0 And NewTrimRect.Height > 0 Then
+
+                '新しい切り抜き枠をもとに切り抜き位置の座標等を再計算する
+                srcDrawRectangle = NewTrimRect
+
+            Else
+                srcDrawRectangle = srcDrawRectangle_temp
+
+            End If
+
+            ' After trimming, the right-click menu changes from aspect ratios to the flip options.
+            Picture_Box.ContextMenuStrip = ContextMenuStrip2
+
+            ''描画をして、新しい画像を表示する処理
+            '作業変数の初期化
+            Area_rect = New Rectangle
+
+            ' This must be cleared before Image_Process, which refreshes the size label only
+            ' outside trimming mode.
+            Trimming_Flag = False
+            ' Stays True only until the form, the tab control or the help button gets focus, since
+            ' each of those clears it.
+            Trimming_Flag_Flag = True
+            Image_Process()
+            Color_Arrange()
+            'テンポラリに描画
+            Picture_Box.Invalidate()
+
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' Wheel events and the crop commit in LostFocus both depend on the box holding focus.
+    ''' </summary>
+    Private Sub Picture_Box_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Box.MouseEnter
+
+        Picture_Box.Select()
+
+    End Sub
+
+    Private Sub Picture_Box_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_Box.MouseUp
+
+        '切り抜き中ならば、切り抜きの開始・終了位置をクリアする
+        '写真の移動中ならば、移動を終了する
+        If Trimming_Flag Then
+
+            '切り抜きの位置をクリックした開始位置をクリア
+            sPos = Nothing
+            ePos = Nothing
+
+
+        Else
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            Load_Flag = False
+        End If
+
+    End Sub
+
+    Private Sub Picture_Box_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_Box.MouseWheel
+
+        'マウス位置にある写真上の点
+        Dim ketsugan As New Point
+
+        '切り抜きモードでない場合
+        '同時に幅などを乗じているだけだと解像度の低下を誘うため，
+        'もとのサイズを基準に拡大倍率を決定し、そこから全体の寸法を求める
+        If Not Trimming_Flag Then
+            ' This is the cursor's offset from the drawn photo's corner, in source pixels, and it
+            ' is kept under the cursor. With e.X 300, drawn X 100 and zoom 2 the offset is 100,
+            ' and at zoom 2.2 the new X is 300 − 220 = 80.
+            ketsugan = New Point(Math.Round((e.X - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((e.Y - desDrawRectangle.Y) / zoomRatio, MidpointRounding.AwayFromZero))
+            'ホイールを上に回した場合はズームイン
+            If e.Delta > 0 Then
+                '縮小率が1000%ではない場合は、縮尺率を上げる
+                If desDrawRectangle.Width < Picture_Box.Width * 10 Or desDrawRectangle.Height < Picture_Box.Height * 10 Then
+                    zoomRatio = zoomRatio * 1.1
+                End If
+            Else
+                'ホイールを下に回した場合はズームアウト
+                If desDrawRectangle.Width > Picture_Box.Width / 2 Or desDrawRectangle.Height > Picture_Box.Height / 2 Then
+                    '縮小率が50%ではない場合は、縮尺率を下げる
+                    zoomRatio = zoomRatio * 0.9
+                End If
+            End If
+
+            desDrawRectangle.Width = Math.Round(srcDrawRectangle.Width * zoomRatio, MidpointRounding.AwayFromZero)
+            desDrawRectangle.Height = Math.Round(srcDrawRectangle.Height * zoomRatio, MidpointRounding.AwayFromZero)
+
+            '写真の幅がPicture_Boxより小さい時、描画場所を中央一致に再設定
+            If desDrawRectangle.Width < Picture_Box.Width Then
+                desDrawRectangle.X = Math.Round((Picture_Box.Width - srcDrawRectangle.Width * zoomRatio) / 2, MidpointRounding.AwayFromZero)
+            Else
+                'X座標の最終座標を作成
+                'マウス位置を基点として写真を描画する場所とサイズ変更後値から算出
+                desDrawRectangle.X = Math.Round(e.X - (ketsugan.X * zoomRatio), MidpointRounding.AwayFromZero)
+            End If
+
+            '写真の高さがPicture_Boxより小さい時、描画場所を中央一致に再設定
+            If desDrawRectangle.Height < Picture_Box.Height Then
+                desDrawRectangle.Y = Math.Round((Picture_Box.Height - srcDrawRectangle.Height * zoomRatio) / 2, MidpointRounding.AwayFromZero)
+            Else
+                '縮尺率を変えた場合のY座標の最終座標を作成
+                desDrawRectangle.Y = Math.Round(e.Y - (ketsugan.Y * zoomRatio), MidpointRounding.AwayFromZero)
+            End If
+
+            '描画
+            Picture_Box.Invalidate()
+
+        End If
+
+
+    End Sub
+
+    Private Sub Picture_Box_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Picture_Box.Paint
+
+        ' Draws canvas, not img, so the view shows the colour adjustments. srcDrawRectangle, in
+        ' image pixels, maps to desDrawRectangle on screen.
+        If Not img Is Nothing Then
+            'アスペクト比を保った状態で描画
+            e.Graphics.DrawImage(canvas, desDrawRectangle, srcDrawRectangle, GraphicsUnit.Pixel)
+
+        End If
+    End Sub
+
+    Private Sub TrackBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar1.ValueChanged
+
+        If Not img Is Nothing Then
+            Label1.Text = "明るさ（" + CStr(TrackBar1.Value) + "）"
+            Color_Arrange()
+
+            Picture_Box.Invalidate()
+        End If
+    End Sub
+
+    Private Sub TrackBar2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar2.ValueChanged
+
+        If Not img Is Nothing Then
+
+            Label2.Text = "コントラスト（" + CStr(TrackBar2.Value) + "）"
+            Color_Arrange()
+
+            Picture_Box.Invalidate()
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' Rebuilds canvas from the untouched img on every call, so slider changes never stack. The
+    ''' first pass applies brightness, contrast and per-channel gain, and the second applies
+    ''' saturation. Canvas must exist and have the same pixel size as img.
+    ''' </summary>
+    Private Sub Color_Arrange()
+
+        Dim offset As Single    ' 輝度
+        Dim scale As Single     ' コントラスト
+        Dim translate As Single ' コントラストによる移動量
+        Dim r_gain As Single    ' Ｒゲイン
+        Dim g_gain As Single    ' Ｇゲイン
+        Dim b_gain As Single    ' Ｂゲイン
+
+        ' 色成分変更のための作業用オブジェクトです
+        Dim cm, sm As ColorMatrix
+
+        ' Graphicオブジェクト
+        Dim g As Graphics
+
+        'キャンバスに描画するGraphicsを取得
+        g = Graphics.FromImage(canvas)
+
+        ' 輝度設定。
+        offset = TrackBar1.Value * 15.0F / 255.0F
+        ' コントラスト設定。
+        scale = 100 + TrackBar2.Value * 10 '0以上200以下にする必要がある
+        ' The contrast slider (-10..10) maps to 0..200 here, then to 0..2, then is squared to
+        ' 0..4. Slider 5 gives 1.5, squared 2.25.
+        scale = scale / 100
+        scale *= scale
+        ' コントラストが上なら縮小、下なら拡大させないとおかしくなる。
+        translate = 0.5F * (1.0F - scale)
+
+        ' 色の設定を行います。
+        r_gain = 1.25 ^ (TrackBar3.Value / 3.0F)
+        g_gain = 1.25 ^ (TrackBar4.Value / 3.0F)
+        b_gain = 1.25 ^ (TrackBar5.Value / 3.0F)
+
+        ' colormatrixオブジェクトに色成分を設定します。
+        cm = New ColorMatrix(New Single()() { _
+                                New Single() {scale * r_gain, 0, 0, 0, 0}, _
+                                New Single() {0, scale * g_gain, 0, 0, 0}, _
+                                New Single() {0, 0, scale * b_gain, 0, 0}, _
+                                New Single() {0, 0, 0, 1, 0}, _
+                                New Single() {offset + translate - 0.0001F, offset + translate - 0.0001F, offset + translate - 0.0001F, 0, 1}})
+
+
+        ' ImageAttributesオブジェクトに色成分変更オブジェクトを設定します。
+        Dim ia As New ImageAttributes
+        ia.SetColorMatrix(cm)
+
+        ' 色成分変更を反映してビットマップを描く。
+        g.DrawImage(img, _
+        New Rectangle(0, 0, canvas.Width, canvas.Height), _
+        0, 0, _
+        img.Width, img.Height, _
+        GraphicsUnit.Pixel, ia)
+
+        ' 鮮やかさ。
+        sm = New ColorMatrix
+
+        ' 彩度の設定を行う。
+        ' 彩度の設定ではオフセットは増えません。
+        sm.Matrix01 = (1.0F - (TrackBar6.Value / 10.0F)) * 0.3086F
+        sm.Matrix02 = sm.Matrix01
+        sm.Matrix00 = sm.Matrix01 + (TrackBar6.Value / 10.0F)
+
+        sm.Matrix10 = (1.0F - (TrackBar6.Value / 10.0F)) * 0.6094F
+        sm.Matrix12 = sm.Matrix10
+        sm.Matrix11 = sm.Matrix10 + (TrackBar6.Value / 10.0F)
+
+        sm.Matrix20 = (1.0F - (TrackBar6.Value / 10.0F)) * 0.082F
+        sm.Matrix21 = sm.Matrix20
+        sm.Matrix22 = sm.Matrix20 + (TrackBar6.Value / 10.0F)
+
+        ' Only the saturation matrix applies in this second pass, so brightness, contrast and
+        ' gains are not applied twice.
+        ia.ClearColorMatrix()
+        ia.SetColorMatrix(sm)
+
+        ' Reads canvas back into itself with an img-sized source rectangle, which relies on both
+        ' bitmaps having the same size.
+        g.DrawImage(canvas, _
+        New Rectangle(0, 0, canvas.Width, canvas.Height), _
+        0, 0, _
+        img.Width, img.Height, _
+        GraphicsUnit.Pixel, ia)
+
+        g.Dispose()
+
+    End Sub
+
+    Private Sub TrackBar3_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar3.ValueChanged
+        If Not img Is Nothing Then
+            Label3.Text = "赤（" + CStr(TrackBar3.Value) + "）"
+            Color_Arrange()
+            Picture_Box.Invalidate()
+        End If
+    End Sub
+
+    Private Sub TrackBar4_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar4.ValueChanged
+        If Not img Is Nothing Then
+            Label4.Text = "緑（" + CStr(TrackBar4.Value) + "）"
+            Color_Arrange()
+            Picture_Box.Invalidate()
+        End If
+    End Sub
+
+    Private Sub TrackBar5_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar5.ValueChanged
+        If Not img Is Nothing Then
+            Label5.Text = "青（" + CStr(TrackBar5.Value) + "）"
+            Color_Arrange()
+            Picture_Box.Invalidate()
+        End If
+    End Sub
+
+    Private Sub TrackBar6_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar6.ValueChanged
+        If Not img Is Nothing Then
+            ' The slider stores 0 to 20 with 10 as neutral, and the label shows -10 to 10.
+            Label10.Text = "鮮やかさ（" + CStr(TrackBar6.Value - 10) + "）"
+            Color_Arrange()
+            Picture_Box.Invalidate()
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Returns Nothing when no installed encoder matches the format.
+    ''' </summary>
+    Private Shared Function GetEncoderInfo(ByVal format As ImageFormat) As ImageCodecInfo
+        Dim j As Integer
+        Dim encoders As ImageCodecInfo()
+        encoders = ImageCodecInfo.GetImageEncoders()
+        For j = 0 To encoders.Length - 1
+            If encoders(j).FormatID = format.Guid Then
+                Return encoders(j)
+            End If
+        Next j
+        Return Nothing
+    End Function
+
+    Private Sub TabControl1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.GotFocus
+
+        Trimming_Flag_Flag = False
+
+    End Sub
+
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+
+        Panel1.Visible = False
+        Panel2.Visible = False
+        Panel3.Visible = True
+
+    End Sub
+
+#End Region
+
+#Region "ヘルプボタンと説明書の起動"
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+
+        Trimming_Flag_Flag = False
+
+        '説明書の表示
+        Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.TableOfContents)
+
+
+    End Sub
+
+#End Region
+
+#Region "印刷"
+
+    ''' <summary>
+    ''' Prints the current crop of the colour-adjusted canvas, fitted to the margins and scaled by
+    ''' p_zoomRatio2, while the view zoom is ignored. Units are hundredths of an inch. A 4000 × 3000
+    ''' crop on an 827 × 1169 page fits by width at 0.20675 and prints 827 × 620 at Y 274.
+    ''' </summary>
+    Private Sub pd_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+
+        Dim ImageRatio As Double
+        Dim RedPen, GrayPen As Pen
+        ImageRatio = srcDrawRectangle.Width / srcDrawRectangle.Height
+
+
+        '印刷領域の縦横比に対して写真が縦長か横長かを判断し、比が小さい方を基準にする
+        If ImageRatio < e.MarginBounds.Width / e.MarginBounds.Height Then
+            'p_zoomRatio1（写真→ページの倍率）
+            p_zoomRatio1 = (e.MarginBounds.Height / srcDrawRectangle.Height) * p_zoomRatio2
+        Else
+            p_zoomRatio1 = (e.MarginBounds.Width / srcDrawRectangle.Width) * p_zoomRatio2
+        End If
+
+        '描画する座標とサイズの計算
+        p_Rectangle.X = Math.Round((e.MarginBounds.Width - srcDrawRectangle.Width * p_zoomRatio1) / 2, MidpointRounding.AwayFromZero) + e.MarginBounds.X
+        p_Rectangle.Y = Math.Round((e.MarginBounds.Height - srcDrawRectangle.Height * p_zoomRatio1) / 2, MidpointRounding.AwayFromZero) + e.MarginBounds.Y
+        p_Rectangle.Width = Math.Round(srcDrawRectangle.Width * p_zoomRatio1, MidpointRounding.AwayFromZero)
+        p_Rectangle.Height = Math.Round(srcDrawRectangle.Height * p_zoomRatio1, MidpointRounding.AwayFromZero)
+
+        '印刷可能領域の位置だけ描画位置を補正する
+        If Print_Flag Then
+            ' With OriginAtMargins off, a printer's origin is the corner of the printable area, so
+            ' its offset is subtracted to keep the picture where MarginBounds puts it on the
+            ' paper.
+            e.Graphics.DrawImage(Me.canvas, New Rectangle(p_Rectangle.X - Rectangle.Round(e.PageSettings.PrintableArea).X, p_Rectangle.Y - Rectangle.Round(e.PageSettings.PrintableArea).Y, p_Rectangle.Width, p_Rectangle.Height), srcDrawRectangle.X, srcDrawRectangle.Y, srcDrawRectangle.Width, srcDrawRectangle.Height, GraphicsUnit.Pixel)
+        Else
+            e.Graphics.DrawImage(Me.canvas, p_Rectangle, srcDrawRectangle.X, srcDrawRectangle.Y, srcDrawRectangle.Width, srcDrawRectangle.Height, GraphicsUnit.Pixel)
+            RedPen = New Pen(Color.Red, 3)
+            GrayPen = New Pen(Color.YellowGreen, 3)
+            GrayPen.DashStyle = Drawing2D.DashStyle.Dash
+            RedPen.DashStyle = Drawing2D.DashStyle.Dash
+
+            '余白の内側を縁取り
+            e.Graphics.DrawRectangle(GrayPen, CInt(e.MarginBounds.X()), CInt(e.MarginBounds.Y()), e.MarginBounds.Width - 1, e.MarginBounds.Height - 1)
+
+            '用紙の印刷可能領域を縁取り
+            If Not e.PageSettings.Landscape Then
+                e.Graphics.DrawRectangle(RedPen, Rectangle.Round(e.PageSettings.PrintableArea))
+
+            Else
+                '横向きの場合は縦横を入れ替える
+                e.Graphics.DrawRectangle(RedPen, Rectangle.Round(e.PageSettings.PrintableArea).Y, Rectangle.Round(e.PageSettings.PrintableArea).X, Rectangle.Round(e.PageSettings.PrintableArea).Height, Rectangle.Round(e.PageSettings.PrintableArea).Width)
+            End If
+        End If
+
+        e.HasMorePages = False
+
+    End Sub
+
+#End Region
+
+#Region "スライダーラベルのダブルクリックで値を元に戻す"
+
+    Private Sub Label1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.DoubleClick
+        TrackBar1.Value = 0
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+    Private Sub Label2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.DoubleClick
+        TrackBar2.Value = 0
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+    Private Sub Label10_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label10.DoubleClick
+        ' 10 is the neutral saturation, not 0.
+        TrackBar6.Value = 10
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+    Private Sub Label3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.DoubleClick
+        TrackBar3.Value = 0
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+    Private Sub Label4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.DoubleClick
+        TrackBar4.Value = 0
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+    Private Sub Label5_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.DoubleClick
+        TrackBar5.Value = 0
+        Color_Arrange()
+        Picture_Box.Invalidate()
+    End Sub
+
+#End Region
+
+End Class
