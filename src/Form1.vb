@@ -349,6 +349,8 @@ Public Class Form1
 
         ''pd初期設定
         pd.OriginAtMargins = False
+        '印刷とプレビューの描画処理
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
         ''pd初期設定ここまで
 
         'デフォルトの用紙を選択して初期モードを設定する
@@ -493,6 +495,79 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' 反転メニュー（ContextMenuStrip2）の処理。Tag 0:左右反転、1:上下反転
+    ''' </summary>
+    Public Sub F_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        If CInt(CType(sender, ToolStripMenuItem).Tag) = 0 Then
+            Image_RotateFlip(RotateFlipType.RotateNoneFlipX)
+        Else
+            Image_RotateFlip(RotateFlipType.RotateNoneFlipY)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' 八つの機能ボタンに共通のクリック処理。押されたボタンのTagの番号で処理を振り分ける。
+    ''' </summary>
+    Private Sub Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        'この押下で切り抜きが確定した（Picture_Box_LostFocusを通った）かどうか
+        Dim Trimming_End As Boolean = Trimming_Flag_Flag
+        Trimming_Flag_Flag = False
+
+        Select Case CInt(CType(sender, Button).Tag)
+            Case 0
+                '開く
+                OpenFileDialog1.Filter = "画像ファイル|*.jpg;*.jpeg;*.png;*.bmp;*.gif;*.tif;*.tiff|すべてのファイル|*.*"
+                If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+                    File_Open(OpenFileDialog1.FileName)
+                End If
+            Case 1
+                '光補正（明るさ・コントラスト・鮮やかさのスライダー）
+                Panel1.Visible = True
+                Panel2.Visible = False
+                Panel3.Visible = False
+            Case 2
+                '色補正（赤・緑・青のスライダー）
+                Panel1.Visible = False
+                Panel2.Visible = True
+                Panel3.Visible = False
+            Case 3
+                '切り抜き（この押下で切り抜きを終えた場合は、再び始めない）
+                If Not Trimming_End Then
+                    Trimming_Flag = True
+                    '今の切り抜き枠を残して、写真全体を表示する
+                    srcDrawRectangle_temp = srcDrawRectangle
+                    srcDrawRectangle = New Rectangle(0, 0, img_Width, img_Height)
+                    Area_rect = New Rectangle
+                    Image_Process()
+                    Picture_Box.ContextMenuStrip = ContextMenuStrip1
+                    Picture_Box.Focus()
+                    Picture_Box.Invalidate()
+                End If
+            Case 4
+                '右回転
+                Image_RotateFlip(RotateFlipType.Rotate90FlipNone)
+            Case 5
+                '左回転
+                Image_RotateFlip(RotateFlipType.Rotate270FlipNone)
+            Case 6
+                '保存
+                SaveFileDialog1.Filter = "JPEG|*.jpg;*.jpeg|PNG|*.png|BMP|*.bmp"
+                If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
+                    File_Save(SaveFileDialog1.FileName, SaveFileDialog1.FilterIndex)
+                End If
+            Case 7
+                '印刷ウインドウ
+                Dim Print_Window As New Form2
+                Print_Window.ShowDialog(Me)
+                Print_Window.Dispose()
+        End Select
+
+    End Sub
+
+    ''' <summary>
     ''' At the minimum form size of 850 × 610 the tab control gets 725 × 480, the same as set in
     ''' Load. Any resize refits the image and loses the current zoom.
     ''' </summary>
@@ -552,6 +627,184 @@ Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' 写真ファイルを開いて全体を表示し、撮影/ファイル情報を一覧に入れる。画像として読めない
+    ''' ファイルはメッセージを出すだけで、表示中の写真はそのままにする。
+    ''' </summary>
+    Private Sub File_Open(ByVal FileName As String)
+
+        Dim New_img As Bitmap
+        'EXIFの項目番号（撮影日時、絞り値、シャッター速度、露出補正、ISO感度、カメラメーカー、カメラ機種）
+        Dim Exif_Id As Integer() = {&H9003, &H829D, &H829A, &H9204, &H8827, &H10F, &H110}
+        Dim i As Integer
+
+        Try
+            New_img = New Bitmap(FileName)
+        Catch ex As Exception
+            MessageBox.Show("画像ファイルとして開けませんでした。" + Chr(13) + FileName, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End Try
+
+        If Not IsNothing(img) Then
+            img.Dispose()
+            canvas.Dispose()
+        End If
+
+        img = New_img
+        canvas = New Bitmap(img.Width, img.Height)
+        img_Width = img.Width
+        img_Height = img.Height
+        img_wDpi = img.HorizontalResolution
+        img_hDpi = img.VerticalResolution
+        hRes = img_wDpi
+        vRes = img_hDpi
+
+        '写真全体を表示する
+        srcDrawRectangle = New Rectangle(0, 0, img_Width, img_Height)
+        Area_rect = New Rectangle
+        Trimming_Flag = False
+        Picture_Box.ContextMenuStrip = ContextMenuStrip2
+        Image_Process()
+        Color_Arrange()
+        Picture_Box.Invalidate()
+
+        '撮影情報（EXIFに無い項目は空欄）
+        For i = 0 To 6
+            ListView1.Items(i).SubItems(1).Text = ""
+            If Array.IndexOf(img.PropertyIdList, Exif_Id(i)) >= 0 Then
+                ListView1.Items(i).SubItems(1).Text = Exif_Text(img.GetPropertyItem(Exif_Id(i)))
+            End If
+        Next i
+
+        'ファイル情報
+        ListView1.Items(7).SubItems(1).Text = "幅 " + CStr(img_Width) + " x 高さ " + CStr(img_Height) + " pixel"
+        ListView1.Items(8).SubItems(1).Text = CStr(img_wDpi) + " x " + CStr(img_hDpi) + " dpi"
+        ListView1.Items(9).SubItems(1).Text = Format(New FileInfo(FileName).Length / 1024, "#,0.0") + " KB"
+        ListView1.Items(10).SubItems(1).Text = Path.GetFullPath(FileName)
+        ListView1.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
+
+        'ほかの機能ボタンを有効にする
+        For i = 1 To B_No - 1
+            Function_Button(i).Enabled = True
+        Next i
+
+    End Sub
+
+    ''' <summary>
+    ''' EXIFの項目を表示用の文字列にする（Type 2:文字列、3:整数、5と10:分数）。
+    ''' </summary>
+    Private Shared Function Exif_Text(ByVal Item As PropertyItem) As String
+
+        Dim Value As Double
+
+        Select Case Item.Type
+            Case 2
+                Return System.Text.Encoding.ASCII.GetString(Item.Value).TrimEnd(Chr(0)).Trim()
+            Case 3
+                'ISO感度
+                Return CStr(BitConverter.ToUInt16(Item.Value, 0))
+            Case Else
+                If BitConverter.ToInt32(Item.Value, 4) = 0 Then
+                    Return ""
+                End If
+                Value = BitConverter.ToInt32(Item.Value, 0) / BitConverter.ToInt32(Item.Value, 4)
+        End Select
+
+        Select Case Item.Id
+            Case &H829D
+                '絞り値
+                Return "F" + Format(Value, "0.0")
+            Case &H829A
+                'シャッター速度（1秒未満は「1/250 秒」のように表す）
+                If Value < 1 Then
+                    Return "1/" + CStr(Math.Round(1 / Value)) + " 秒"
+                End If
+                Return CStr(Value) + " 秒"
+            Case Else
+                '露出補正
+                Return Format(Value, "+0.0;-0.0;0.0") + " EV"
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' 画面上の新しい切り抜き枠Area_rectを、写真上の座標NewTrimRectに直す。表示は
+    ''' srcDrawRectangleをdesDrawRectangleに描いたものなので、その比で角ごとに変換する。
+    ''' </summary>
+    Private Sub Trimming_Rectangle()
+
+        Dim X1, Y1, X2, Y2 As Integer
+
+        X1 = Math.Round((Area_rect.Left - desDrawRectangle.X) * srcDrawRectangle.Width / desDrawRectangle.Width, MidpointRounding.AwayFromZero)
+        X2 = Math.Round((Area_rect.Right - desDrawRectangle.X) * srcDrawRectangle.Width / desDrawRectangle.Width, MidpointRounding.AwayFromZero)
+        Y1 = Math.Round((Area_rect.Top - desDrawRectangle.Y) * srcDrawRectangle.Height / desDrawRectangle.Height, MidpointRounding.AwayFromZero)
+        Y2 = Math.Round((Area_rect.Bottom - desDrawRectangle.Y) * srcDrawRectangle.Height / desDrawRectangle.Height, MidpointRounding.AwayFromZero)
+
+        NewTrimRect = New Rectangle(srcDrawRectangle.X + X1, srcDrawRectangle.Y + Y1, X2 - X1, Y2 - Y1)
+
+    End Sub
+
+    ''' <summary>
+    ''' 写真とキャンバスを回転または反転し、切り抜き枠も写真の同じ部分を囲むように動かす。
+    ''' </summary>
+    Private Sub Image_RotateFlip(ByVal Kind As RotateFlipType)
+
+        Dim R As Rectangle = srcDrawRectangle
+
+        img.RotateFlip(Kind)
+        canvas.RotateFlip(Kind)
+
+        Select Case Kind
+            Case RotateFlipType.Rotate90FlipNone
+                '右回転：上端が右端になる
+                srcDrawRectangle = New Rectangle(img_Height - R.Bottom, R.X, R.Height, R.Width)
+            Case RotateFlipType.Rotate270FlipNone
+                '左回転：左端が下端になる
+                srcDrawRectangle = New Rectangle(R.Y, img_Width - R.Right, R.Height, R.Width)
+            Case RotateFlipType.RotateNoneFlipX
+                srcDrawRectangle.X = img_Width - R.Right
+            Case RotateFlipType.RotateNoneFlipY
+                srcDrawRectangle.Y = img_Height - R.Bottom
+        End Select
+
+        img_Width = img.Width
+        img_Height = img.Height
+
+        Image_Process()
+        Color_Arrange()
+        Picture_Box.Invalidate()
+
+    End Sub
+
+    ''' <summary>
+    ''' 表示中の写真（色調整したキャンバスの切り抜き部分）を元の解像度で保存する。
+    ''' Type はSaveFileDialog1の種類の番号（1:JPEG、2:PNG、3:BMP）。
+    ''' </summary>
+    Private Sub File_Save(ByVal FileName As String, ByVal Type As Integer)
+
+        Dim Save_img As Bitmap = canvas.Clone(srcDrawRectangle, canvas.PixelFormat)
+        Dim eps As New EncoderParameters(1)
+
+        '解像度の記録が無い写真（0 dpi）は、既定の解像度のまま保存する
+        If hRes > 0 And vRes > 0 Then
+            Save_img.SetResolution(hRes, vRes)
+        End If
+
+        Select Case Type
+            Case 1
+                'JPEGは画質を指定して保存する
+                eps.Param(0) = New EncoderParameter(Encoder.Quality, 95L)
+                Save_img.Save(FileName, GetEncoderInfo(ImageFormat.Jpeg), eps)
+            Case 2
+                Save_img.Save(FileName, ImageFormat.Png)
+            Case Else
+                Save_img.Save(FileName, ImageFormat.Bmp)
+        End Select
+
+        Save_img.Dispose()
+
+    End Sub
+
 #End Region
 
 #Region "ピクチャーに対する動作を設定する"
@@ -573,6 +826,73 @@ Public Class Form1
         ' For any other data Effect stays None, so DragDrop fires only for files.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' 写真の上で左ボタンを押した時、切り抜き中は新しい切り抜き枠を描き始め、それ以外は写真の
+    ''' 移動を始める。
+    ''' </summary>
+    Private Sub Picture_Box_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_Box.MouseDown
+
+        If img Is Nothing OrElse e.Button <> MouseButtons.Left OrElse Not desDrawRectangle.Contains(e.Location) Then
+            Exit Sub
+        End If
+
+        If Trimming_Flag Then
+            sPos = e
+            Area_rect = New Rectangle
+        Else
+            Load_Flag = True
+            Me.Cursor = System.Windows.Forms.Cursors.SizeAll
+            mouse_point = e.Location
+            imgPoint1 = desDrawRectangle.Location
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' ドラッグ中、切り抜き中は写真の内側に縦横比を保った新しい枠を作り、それ以外は押した位置からの
+    ''' 移動量だけ写真を動かす。
+    ''' </summary>
+    Private Sub Picture_Box_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_Box.MouseMove
+
+        Dim W, H As Integer
+
+        If Trimming_Flag And Not IsNothing(sPos) Then
+            '終了位置を写真の内側に収める
+            ePos = New MouseEventArgs(e.Button, 0, Math.Min(Math.Max(e.X, desDrawRectangle.Left), desDrawRectangle.Right - 1), Math.Min(Math.Max(e.Y, desDrawRectangle.Top), desDrawRectangle.Bottom - 1), 0)
+            W = Math.Abs(ePos.X - sPos.X)
+            H = Math.Abs(ePos.Y - sPos.Y)
+
+            '縦横比の指定がある場合は、ドラッグした範囲に収まる大きさにする
+            If Horizontal > 0 And Vertical > 0 Then
+                If W * Vertical / Horizontal <= H Then
+                    H = Int(W * Vertical / Horizontal)
+                Else
+                    W = Int(H * Horizontal / Vertical)
+                End If
+            End If
+
+            Area_rect = New Rectangle(If(ePos.X < sPos.X, sPos.X - W, sPos.X), If(ePos.Y < sPos.Y, sPos.Y - H, sPos.Y), W, H)
+            Picture_Box.Invalidate()
+
+        ElseIf Load_Flag Then
+            desDrawRectangle.Location = New Point(imgPoint1.X + e.X - mouse_point.X, imgPoint1.Y + e.Y - mouse_point.Y)
+            Picture_Box.Invalidate()
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' 切り抜き中に写真をダブルクリックすると、写真全体を選び直す。
+    ''' </summary>
+    Private Sub Picture_Box_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Box.DoubleClick
+
+        If Trimming_Flag Then
+            Area_rect = desDrawRectangle
+            Picture_Box.Invalidate()
         End If
 
     End Sub
@@ -625,7 +945,18 @@ Public Class Form1
     ''' </summary>
     Private Sub Picture_Box_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Box.MouseEnter
 
-        Picture_Box.Select()
+        Picture_Box.Focus()
+
+    End Sub
+
+    ''' <summary>
+    ''' ↑↓キーをフォーカスの移動に使わず、Form1_KeyDownのズームに届ける。
+    ''' </summary>
+    Private Sub Picture_Box_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles Picture_Box.PreviewKeyDown
+
+        If e.KeyData = Keys.Up Or e.KeyData = Keys.Down Then
+            e.IsInputKey = True
+        End If
 
     End Sub
 
@@ -709,6 +1040,17 @@ Public Class Form1
         If Not img Is Nothing Then
             'アスペクト比を保った状態で描画
             e.Graphics.DrawImage(canvas, desDrawRectangle, srcDrawRectangle, GraphicsUnit.Pixel)
+
+            If Trimming_Flag Then
+                '今の切り抜き枠を黄緑色で、新しい切り抜き枠を赤色で縁取る
+                Using Frame_Pen As New Pen(Color.YellowGreen, 2)
+                    e.Graphics.DrawRectangle(Frame_Pen, CInt(desDrawRectangle.X + srcDrawRectangle_temp.X * zoomRatio), CInt(desDrawRectangle.Y + srcDrawRectangle_temp.Y * zoomRatio), CInt(srcDrawRectangle_temp.Width * zoomRatio), CInt(srcDrawRectangle_temp.Height * zoomRatio))
+                    If Not Area_rect.IsEmpty Then
+                        Frame_Pen.Color = Color.Red
+                        e.Graphics.DrawRectangle(Frame_Pen, Area_rect)
+                    End If
+                End Using
+            End If
 
         End If
     End Sub
@@ -899,8 +1241,8 @@ Public Class Form1
 
         Trimming_Flag_Flag = False
 
-        '説明書の表示
-        Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.TableOfContents)
+        '説明書の表示（表示する項目を指定する形は、Mono では何もしないため使わない）
+        Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
 
 
     End Sub
@@ -940,7 +1282,11 @@ Public Class Form1
             ' With OriginAtMargins off, a printer's origin is the corner of the printable area, so
             ' its offset is subtracted to keep the picture where MarginBounds puts it on the
             ' paper.
-            e.Graphics.DrawImage(Me.canvas, New Rectangle(p_Rectangle.X - Rectangle.Round(e.PageSettings.PrintableArea).X, p_Rectangle.Y - Rectangle.Round(e.PageSettings.PrintableArea).Y, p_Rectangle.Width, p_Rectangle.Height), srcDrawRectangle.X, srcDrawRectangle.Y, srcDrawRectangle.Width, srcDrawRectangle.Height, GraphicsUnit.Pixel)
+            ' Mono（libgdiplus）のプリンターへの描画では、切り取り範囲を指定した DrawImage の大きさが
+            ' 狂うため、切り抜いた写真をそのまま描く。
+            Using Print_img As Bitmap = Me.canvas.Clone(srcDrawRectangle, Me.canvas.PixelFormat)
+                e.Graphics.DrawImage(Print_img, New Rectangle(p_Rectangle.X - Rectangle.Round(e.PageSettings.PrintableArea).X, p_Rectangle.Y - Rectangle.Round(e.PageSettings.PrintableArea).Y, p_Rectangle.Width, p_Rectangle.Height))
+            End Using
         Else
             e.Graphics.DrawImage(Me.canvas, p_Rectangle, srcDrawRectangle.X, srcDrawRectangle.Y, srcDrawRectangle.Width, srcDrawRectangle.Height, GraphicsUnit.Pixel)
             RedPen = New Pen(Color.Red, 3)
