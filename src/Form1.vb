@@ -1167,6 +1167,7 @@ Public Class Form1
         GraphicsUnit.Pixel, ia)
 
         g.Dispose()
+        ia.Dispose()
 
     End Sub
 
@@ -1305,6 +1306,8 @@ Public Class Form1
                 '横向きの場合は縦横を入れ替える
                 e.Graphics.DrawRectangle(RedPen, Rectangle.Round(e.PageSettings.PrintableArea).Y, Rectangle.Round(e.PageSettings.PrintableArea).X, Rectangle.Round(e.PageSettings.PrintableArea).Height, Rectangle.Round(e.PageSettings.PrintableArea).Width)
             End If
+            RedPen.Dispose()
+            GrayPen.Dispose()
         End If
 
         e.HasMorePages = False
