@@ -63,9 +63,9 @@ Public Class Form1
     'クリック位置
     Private mouse_point As System.Drawing.Point
 
-    Private Load_Flag As Boolean
+    Private Move_Flag As Boolean
     Private Trimming_Flag As Boolean
-    Private Trimming_Flag_Flag As Boolean
+    Private Trimming_End_Flag As Boolean
 
 
     '切り抜き用開始座標オブジェクト
@@ -132,7 +132,7 @@ Public Class Form1
 
     Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         '切り抜き有効化判定フラグの無効化
-        Trimming_Flag_Flag = False
+        Trimming_End_Flag = False
 
     End Sub
 
@@ -273,9 +273,9 @@ Public Class Form1
             TabControl1.SelectedIndex = 0
 
             'フラグの初期化
-            Load_Flag = False
+            Move_Flag = False
             Trimming_Flag = False
-            Trimming_Flag_Flag = False
+            Trimming_End_Flag = False
 
         End With
 
@@ -513,8 +513,8 @@ Public Class Form1
     Private Sub Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         'この押下で切り抜きが確定した（Picture_Box_LostFocusを通った）かどうか
-        Dim Trimming_End As Boolean = Trimming_Flag_Flag
-        Trimming_Flag_Flag = False
+        Dim Trimming_End As Boolean = Trimming_End_Flag
+        Trimming_End_Flag = False
 
         Select Case CInt(CType(sender, Button).Tag)
             Case 0
@@ -844,7 +844,7 @@ Public Class Form1
             sPos = e
             Area_rect = New Rectangle
         Else
-            Load_Flag = True
+            Move_Flag = True
             Me.Cursor = System.Windows.Forms.Cursors.SizeAll
             mouse_point = e.Location
             imgPoint1 = desDrawRectangle.Location
@@ -878,7 +878,7 @@ Public Class Form1
             Area_rect = New Rectangle(If(ePos.X < sPos.X, sPos.X - W, sPos.X), If(ePos.Y < sPos.Y, sPos.Y - H, sPos.Y), W, H)
             Picture_Box.Invalidate()
 
-        ElseIf Load_Flag Then
+        ElseIf Move_Flag Then
             desDrawRectangle.Location = New Point(imgPoint1.X + e.X - mouse_point.X, imgPoint1.Y + e.Y - mouse_point.Y)
             Picture_Box.Invalidate()
         End If
@@ -930,7 +930,7 @@ Public Class Form1
             Trimming_Flag = False
             ' Stays True only until the form, the tab control or the help button gets focus, since
             ' each of those clears it.
-            Trimming_Flag_Flag = True
+            Trimming_End_Flag = True
             Image_Process()
             Color_Arrange()
             'テンポラリに描画
@@ -973,7 +973,7 @@ Public Class Form1
 
         Else
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            Load_Flag = False
+            Move_Flag = False
         End If
 
     End Sub
@@ -1222,7 +1222,7 @@ Public Class Form1
 
     Private Sub TabControl1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.GotFocus
 
-        Trimming_Flag_Flag = False
+        Trimming_End_Flag = False
 
     End Sub
 
@@ -1240,7 +1240,7 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Trimming_Flag_Flag = False
+        Trimming_End_Flag = False
 
         '説明書の表示（表示する項目を指定する形は、Mono では何もしないため使わない）
         Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
