@@ -198,13 +198,13 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim Funtion_No(B_No) As String
-        Dim Tri_M_No(T_M_No) As String
+        Dim Function_Name(B_No) As String
+        Dim T_Menu(T_M_No) As String
         Dim F_Menu(F_M_No) As String
 
         Dim Fun_image(B_No) As Image
 
-        Dim Tag_Name As String
+        Dim File_Path As String
 
         Dim Function_i, Function_j As Integer
 
@@ -279,14 +279,14 @@ Public Class Form1
 
         End With
 
-        Funtion_No(0) = "開く"
-        Funtion_No(1) = "光補正"
-        Funtion_No(2) = "色補正"
-        Funtion_No(3) = "切り抜"
-        Funtion_No(4) = "右回転"
-        Funtion_No(5) = "左回転"
-        Funtion_No(6) = "保存"
-        Funtion_No(7) = "印刷"
+        Function_Name(0) = "開く"
+        Function_Name(1) = "光補正"
+        Function_Name(2) = "色補正"
+        Function_Name(3) = "切り抜"
+        Function_Name(4) = "右回転"
+        Function_Name(5) = "左回転"
+        Function_Name(6) = "保存"
+        Function_Name(7) = "印刷"
 
         Fun_image(0) = My.Resources.open
         Fun_image(1) = My.Resources.brightness
@@ -310,7 +310,7 @@ Public Class Form1
                 ' Buttons stack 70 pixels apart, so the eighth sits at top 500.
                 .Top = (Function_i * 70) + 10
                 .Size = New Size(80, 60)
-                .Text = Funtion_No(Function_i)
+                .Text = Function_Name(Function_i)
                 .Font = New Font("MS UI Gothic", 11, FontStyle.Regular)
                 .Tag = Function_i
                 .BackColor = System.Drawing.SystemColors.Control
@@ -367,22 +367,22 @@ Public Class Form1
 
 
         '切り抜き時の縦横比の選択肢
-        Tri_M_No(0) = "自由選択"
-        Tri_M_No(1) = "幅 : 高さ = 1 : 1"
-        Tri_M_No(2) = "幅 : 高さ = 2 : 1"
-        Tri_M_No(3) = "幅 : 高さ = 3 : 2"
-        Tri_M_No(4) = "幅 : 高さ = 4 : 3"
-        Tri_M_No(5) = "幅 : 高さ = 16 : 9"
-        Tri_M_No(6) = "幅 : 高さ = 1 : 2"
-        Tri_M_No(7) = "幅 : 高さ = 2 : 3"
-        Tri_M_No(8) = "幅 : 高さ = 3 : 4"
-        Tri_M_No(9) = "幅 : 高さ = 9 : 16"
+        T_Menu(0) = "自由選択"
+        T_Menu(1) = "幅 : 高さ = 1 : 1"
+        T_Menu(2) = "幅 : 高さ = 2 : 1"
+        T_Menu(3) = "幅 : 高さ = 3 : 2"
+        T_Menu(4) = "幅 : 高さ = 4 : 3"
+        T_Menu(5) = "幅 : 高さ = 16 : 9"
+        T_Menu(6) = "幅 : 高さ = 1 : 2"
+        T_Menu(7) = "幅 : 高さ = 2 : 3"
+        T_Menu(8) = "幅 : 高さ = 3 : 4"
+        T_Menu(9) = "幅 : 高さ = 9 : 16"
 
         For Function_j = 0 To T_M_No - 1
 
             T_Context_Menu(Function_j) = New ToolStripMenuItem()
             With T_Context_Menu(Function_j)
-                .Text = Tri_M_No(Function_j)
+                .Text = T_Menu(Function_j)
                 ' T_Menu_Click finds items by this name in ContextMenuStrip1, so names must be
                 ' unique within that strip. The same names in ContextMenuStrip2 do not collide.
                 .Name = "ToolStripMenuItem" & CStr(Function_j)
@@ -415,9 +415,9 @@ Public Class Form1
         T_Context_Menu(0).Checked = True
 
         ' Opens only the first argument that names an existing file and ignores the rest.
-        For Each Tag_Name In My.Application.CommandLineArgs
-            If File.Exists(Tag_Name) Then
-                File_Open(Tag_Name)
+        For Each File_Path In My.Application.CommandLineArgs
+            If File.Exists(File_Path) Then
+                File_Open(File_Path)
                 Exit Sub
             End If
         Next
@@ -813,11 +813,11 @@ Public Class Form1
 
         ' Only the first dropped file is opened.
         Dim filename As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
-        Dim Tag_Name As String
+        Dim File_Path As String
 
-        Tag_Name = filename(0)
+        File_Path = filename(0)
 
-        File_Open(Tag_Name)
+        File_Open(File_Path)
 
 
     End Sub
