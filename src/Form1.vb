@@ -145,12 +145,12 @@ Public Class Form1
 
         ' Holds the photo point at the centre of the box, so arrow zoom keeps that point centred
         ' the way the wheel keeps the point under the cursor.
-        Dim ketsugan As New Point
+        Dim Ref_Point As New Point
 
         '非切り抜き時
         If Not Trimming_Flag Then
             '参照点の再設定（Picture_Box表示領域の中心位置に表示している写真上の点）
-            ketsugan = New Point(Math.Round((Picture_Box.Width / 2 - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((Picture_Box.Height / 2 - desDrawRectangle.Y) / zoomRatio, _
+            Ref_Point = New Point(Math.Round((Picture_Box.Width / 2 - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((Picture_Box.Height / 2 - desDrawRectangle.Y) / zoomRatio, _
                              MidpointRounding.AwayFromZero))
 
             '押されたキーが「↑」の場合（上キーが押されたらズームイン）
@@ -178,7 +178,7 @@ Public Class Form1
             Else
                 'X座標の最終座標を作成
                 'Picture_Box表示領域の中心付近を基点として写真を描画する場所とサイズ変更後値から算出
-                desDrawRectangle.X = Math.Round((Picture_Box.Width) / 2 - ketsugan.X * zoomRatio, MidpointRounding.AwayFromZero)
+                desDrawRectangle.X = Math.Round((Picture_Box.Width) / 2 - Ref_Point.X * zoomRatio, MidpointRounding.AwayFromZero)
             End If
 
             '写真の高さがPicture_Boxより小さい時、描画場所を中央一致に再設定
@@ -186,7 +186,7 @@ Public Class Form1
                 desDrawRectangle.Y = Math.Round((Picture_Box.Height - srcDrawRectangle.Height * zoomRatio) / 2, MidpointRounding.AwayFromZero)
             Else
                 '縮尺率を変えた場合のY座標の最終座標を作成
-                desDrawRectangle.Y = Math.Round((Picture_Box.Height) / 2 - ketsugan.Y * zoomRatio, MidpointRounding.AwayFromZero)
+                desDrawRectangle.Y = Math.Round((Picture_Box.Height) / 2 - Ref_Point.Y * zoomRatio, MidpointRounding.AwayFromZero)
             End If
 
             '描画
@@ -429,10 +429,10 @@ Public Class Form1
     ''' </summary>
     Public Sub T_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim cName As ToolStripMenuItem
-        cName = CType(sender, ToolStripMenuItem)
+        Dim Selected_Menu As ToolStripMenuItem
+        Selected_Menu = CType(sender, ToolStripMenuItem)
         '選択された項目のCheckedプロパティをtrue（チェックあり）にする
-        cName.Checked = True
+        Selected_Menu.Checked = True
 
         '選択された項目以外のCheckedプロパティを
         'false（チェックなし）にする
@@ -441,51 +441,51 @@ Public Class Form1
 
             ' Compares by reference with the item found by name, which depends on the names being
             ' unique.
-            If menu IsNot ContextMenuStrip1.Items.Item(cName.Name) Then
+            If menu IsNot ContextMenuStrip1.Items.Item(Selected_Menu.Name) Then
                 CType(menu, ToolStripMenuItem).Checked = False
             End If
         Next
 
 
         '縦横比の計算式の割り振り
-        If CInt(cName.Tag) = 0 Then
+        If CInt(Selected_Menu.Tag) = 0 Then
             '自由選択
             Horizontal = 0
             Vertical = 0
-        ElseIf CInt(cName.Tag) = 1 Then
+        ElseIf CInt(Selected_Menu.Tag) = 1 Then
             '1:1
             Horizontal = 1
             Vertical = 1
-        ElseIf CInt(cName.Tag) = 2 Then
+        ElseIf CInt(Selected_Menu.Tag) = 2 Then
             '2:1
             Horizontal = 2
             Vertical = 1
-        ElseIf CInt(cName.Tag) = 3 Then
+        ElseIf CInt(Selected_Menu.Tag) = 3 Then
             '3:2
             Horizontal = 3
             Vertical = 2
-        ElseIf CInt(cName.Tag) = 4 Then
+        ElseIf CInt(Selected_Menu.Tag) = 4 Then
             '4:3
             Horizontal = 4
             Vertical = 3
-        ElseIf CInt(cName.Tag) = 5 Then
+        ElseIf CInt(Selected_Menu.Tag) = 5 Then
             '16:9
             Horizontal = 16.0
             Vertical = 9
-        ElseIf CInt(cName.Tag) = 6 Then
+        ElseIf CInt(Selected_Menu.Tag) = 6 Then
             ' 縦が長い場合
             '1:2
             Horizontal = 1
             Vertical = 2
-        ElseIf CInt(cName.Tag) = 7 Then
+        ElseIf CInt(Selected_Menu.Tag) = 7 Then
             '2:3
             Horizontal = 2
             Vertical = 3
-        ElseIf CInt(cName.Tag) = 8 Then
+        ElseIf CInt(Selected_Menu.Tag) = 8 Then
             '3:4
             Horizontal = 3
             Vertical = 4
-        ElseIf CInt(cName.Tag) = 9 Then
+        ElseIf CInt(Selected_Menu.Tag) = 9 Then
             '9:16
             Horizontal = 9.0
             Vertical = 16
@@ -981,7 +981,7 @@ Public Class Form1
     Private Sub Picture_Box_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_Box.MouseWheel
 
         'マウス位置にある写真上の点
-        Dim ketsugan As New Point
+        Dim Ref_Point As New Point
 
         '切り抜きモードでない場合
         '同時に幅などを乗じているだけだと解像度の低下を誘うため，
@@ -990,7 +990,7 @@ Public Class Form1
             ' This is the cursor's offset from the drawn photo's corner, in source pixels, and it
             ' is kept under the cursor. With e.X 300, drawn X 100 and zoom 2 the offset is 100,
             ' and at zoom 2.2 the new X is 300 − 220 = 80.
-            ketsugan = New Point(Math.Round((e.X - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((e.Y - desDrawRectangle.Y) / zoomRatio, MidpointRounding.AwayFromZero))
+            Ref_Point = New Point(Math.Round((e.X - desDrawRectangle.X) / zoomRatio, MidpointRounding.AwayFromZero), Math.Round((e.Y - desDrawRectangle.Y) / zoomRatio, MidpointRounding.AwayFromZero))
             'ホイールを上に回した場合はズームイン
             If e.Delta > 0 Then
                 '縮小率が1000%ではない場合は、縮尺率を上げる
@@ -1014,7 +1014,7 @@ Public Class Form1
             Else
                 'X座標の最終座標を作成
                 'マウス位置を基点として写真を描画する場所とサイズ変更後値から算出
-                desDrawRectangle.X = Math.Round(e.X - (ketsugan.X * zoomRatio), MidpointRounding.AwayFromZero)
+                desDrawRectangle.X = Math.Round(e.X - (Ref_Point.X * zoomRatio), MidpointRounding.AwayFromZero)
             End If
 
             '写真の高さがPicture_Boxより小さい時、描画場所を中央一致に再設定
@@ -1022,7 +1022,7 @@ Public Class Form1
                 desDrawRectangle.Y = Math.Round((Picture_Box.Height - srcDrawRectangle.Height * zoomRatio) / 2, MidpointRounding.AwayFromZero)
             Else
                 '縮尺率を変えた場合のY座標の最終座標を作成
-                desDrawRectangle.Y = Math.Round(e.Y - (ketsugan.Y * zoomRatio), MidpointRounding.AwayFromZero)
+                desDrawRectangle.Y = Math.Round(e.Y - (Ref_Point.Y * zoomRatio), MidpointRounding.AwayFromZero)
             End If
 
             '描画
@@ -1260,7 +1260,7 @@ Public Class Form1
     Private Sub pd_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
         Dim ImageRatio As Double
-        Dim RedPen, GrayPen As Pen
+        Dim RedPen, YellowGreenPen As Pen
         ImageRatio = srcDrawRectangle.Width / srcDrawRectangle.Height
 
 
@@ -1291,12 +1291,12 @@ Public Class Form1
         Else
             e.Graphics.DrawImage(Me.canvas, p_Rectangle, srcDrawRectangle.X, srcDrawRectangle.Y, srcDrawRectangle.Width, srcDrawRectangle.Height, GraphicsUnit.Pixel)
             RedPen = New Pen(Color.Red, 3)
-            GrayPen = New Pen(Color.YellowGreen, 3)
-            GrayPen.DashStyle = Drawing2D.DashStyle.Dash
+            YellowGreenPen = New Pen(Color.YellowGreen, 3)
+            YellowGreenPen.DashStyle = Drawing2D.DashStyle.Dash
             RedPen.DashStyle = Drawing2D.DashStyle.Dash
 
             '余白の内側を縁取り
-            e.Graphics.DrawRectangle(GrayPen, CInt(e.MarginBounds.X()), CInt(e.MarginBounds.Y()), e.MarginBounds.Width - 1, e.MarginBounds.Height - 1)
+            e.Graphics.DrawRectangle(YellowGreenPen, CInt(e.MarginBounds.X()), CInt(e.MarginBounds.Y()), e.MarginBounds.Width - 1, e.MarginBounds.Height - 1)
 
             '用紙の印刷可能領域を縁取り
             If Not e.PageSettings.Landscape Then
@@ -1307,7 +1307,7 @@ Public Class Form1
                 e.Graphics.DrawRectangle(RedPen, Rectangle.Round(e.PageSettings.PrintableArea).Y, Rectangle.Round(e.PageSettings.PrintableArea).X, Rectangle.Round(e.PageSettings.PrintableArea).Height, Rectangle.Round(e.PageSettings.PrintableArea).Width)
             End If
             RedPen.Dispose()
-            GrayPen.Dispose()
+            YellowGreenPen.Dispose()
         End If
 
         e.HasMorePages = False
