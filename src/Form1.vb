@@ -669,7 +669,7 @@ Public Class Form1
         Picture_Box.Invalidate()
 
         '撮影情報（EXIFに無い項目は空欄）
-        For i = 0 To 6
+        For i = 0 To Exif_Id.Length - 1
             ListView1.Items(i).SubItems(1).Text = ""
             If Array.IndexOf(img.PropertyIdList, Exif_Id(i)) >= 0 Then
                 ListView1.Items(i).SubItems(1).Text = Exif_Text(img.GetPropertyItem(Exif_Id(i)))
@@ -1296,7 +1296,7 @@ Public Class Form1
             RedPen.DashStyle = Drawing2D.DashStyle.Dash
 
             '余白の内側を縁取り
-            e.Graphics.DrawRectangle(YellowGreenPen, CInt(e.MarginBounds.X()), CInt(e.MarginBounds.Y()), e.MarginBounds.Width - 1, e.MarginBounds.Height - 1)
+            e.Graphics.DrawRectangle(YellowGreenPen, e.MarginBounds.X, e.MarginBounds.Y, e.MarginBounds.Width - 1, e.MarginBounds.Height - 1)
 
             '用紙の印刷可能領域を縁取り
             If Not e.PageSettings.Landscape Then
