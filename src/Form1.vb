@@ -656,8 +656,6 @@ Public Class Form1
         img_Height = img.Height
         img_wDpi = img.HorizontalResolution
         img_hDpi = img.VerticalResolution
-        hRes = img_wDpi
-        vRes = img_hDpi
 
         '写真全体を表示する
         srcDrawRectangle = New Rectangle(0, 0, img_Width, img_Height)
@@ -786,8 +784,8 @@ Public Class Form1
         Dim eps As New EncoderParameters(1)
 
         '解像度の記録が無い写真（0 dpi）は、既定の解像度のまま保存する
-        If hRes > 0 And vRes > 0 Then
-            Save_img.SetResolution(hRes, vRes)
+        If img_wDpi > 0 And img_hDpi > 0 Then
+            Save_img.SetResolution(img_wDpi, img_hDpi)
         End If
 
         Select Case Type
